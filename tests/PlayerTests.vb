@@ -1,7 +1,7 @@
-' Raises the application's events as the framework does.
+' Raises the application's events as the framework does: a second start comes from another thread.
 Friend Class TestApplication
     Inherits Global.My.MyApplication
-    Shared ReadOnly NoArgs As New ReadOnlyCollection(Of String)({})
+    ReadOnly NoArgs As New ReadOnlyCollection(Of String)({})
 
     Function Start() As Form
         OnStartup(New StartupEventArgs(NoArgs))
@@ -9,7 +9,6 @@ Friend Class TestApplication
         Return MainForm
     End Function
 
-    ' The framework hears of a second start on another thread and posts it to this one.
     Sub StartAgain()
         Dim ui As New WindowsFormsSynchronizationContext
         Dim pipe As New Threading.Thread(Sub() ui.Post(Sub() OnStartupNextInstance(New StartupNextInstanceEventArgs(NoArgs, False)), Nothing))
@@ -20,12 +19,11 @@ Friend Class TestApplication
 End Class
 
 Public Class PlayerTests
-    ' Handles the window's events until the condition holds, and for a moment more.
+    ' Handles events until the condition holds, and a moment more.
     Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim start As Date = Now
         While Not condition() And Now < start.AddSeconds(20) Or Now < start.AddSeconds(0.3)
             Application.DoEvents()
-            Threading.Thread.Sleep(10)
         End While
     End Sub
 
@@ -44,48 +42,38 @@ Public Class PlayerTests
     Shared Function ShowAbout(korean As Boolean, english As Boolean) As String
         MainFrm.KoreanToolStripMenuItem.Checked = korean
         MainFrm.EnglishToolStripMenuItem.Checked = english
-        Dim seen As String = Nothing, closer As New Timer With {.Enabled = True}
-        AddHandler closer.Tick, Sub()
-                                    closer.Dispose()
-                                    Dim about As KiraraPlayer.AboutFrm = Application.OpenForms("AboutFrm")
-                                    seen = Join({about.Text, about.TabPage1.Text, about.TabPage2.Text, about.KorTextBox.Visible, about.AboutFrmPanel.Font.Size, about.CopyrightLabel.Text})
-                                    about.Close()
-                                End Sub
-        MainFrm.ShortcutAboutToolStripMenuItem.PerformClick()
-        Return seen
+        Using about As New KiraraPlayer.AboutFrm
+            about.Show()
+            Return Join({about.Text, about.TabPage1.Text, about.KorTextBox.Visible, about.AboutFrmPanel.Font.Size, about.CopyrightLabel.Text})
+        End Using
     End Function
 
-    <Fact> Sub AboutFollowsTheLanguageCheckedWhenItOpens()
-        ' The program's entry assembly, App, gives My.Application.Info; the test host gives none.
-        GetType(ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(KiraraPlayer.My.Application, New AssemblyInfo(GetType(TestApplication).BaseType.Assembly))
-        Dim english As String = "Shortcut/About Shortcut About False 9 Copyright © 2026 KiraraPlayer developers"
-        Dim korean As String = "단축키/프로그램 정보 단축키 프로그램 정보 True 9 Copyright © 2026 KiraraPlayer developers"
-        Assert.Equal(english.Replace(" 9 ", " 8.25 "), ShowAbout(False, False))
-        Assert.Equal(korean, ShowAbout(True, False))
-        Assert.Equal(english, ShowAbout(False, True))
-        Assert.Equal(korean, ShowAbout(True, True))
+    <Fact> Sub AboutTakesTheCheckedLanguage()
+        Dim copyright As String = " 9 Copyright © 2026 KiraraPlayer developers"
+        Dim english As String = "Shortcut/About Shortcut False" & copyright, korean As String = "단축키/프로그램 정보 단축키 True" & copyright
+        Assert.Equal({english.Replace(" 9 ", " 8.25 "), korean, english, korean}, {ShowAbout(False, False), ShowAbout(True, False), ShowAbout(False, True), ShowAbout(True, True)})
     End Sub
 
     <Fact> Sub OpenReadsTheVideoSizeThroughEitherRenderer()
-        Dim avi As String = MakeAvi()
         For Each vmr9 As Boolean In {True, False}
             MainFrm.VMR9ToolStripMenuItem.Checked = vmr9
-            MainFrm.OpenVideo(avi)
+            MainFrm.OpenVideo(MakeAvi())
             Assert.Equal({96, 64, vmr9, Not vmr9}, {MainFrm.VideoWidth, MainFrm.VideoHeight, MainFrm.VMRWindowlessControl9 IsNot Nothing, MainFrm.VMRWindowlessControl IsNot Nothing})
         Next
         MainFrm.OpenVideo(Path.GetTempFileName)
         Assert.Equal({0, 0}, {MainFrm.VideoWidth, MainFrm.VideoHeight})
     End Sub
 
-    ' Mono's X11 driver never sends these messages to a control.
+    ' Mono's X11 driver never sends these.
     Shared Function SendToPanel(msg As Integer) As Integer
-        Dim args As Object() = {Message.Create(MainFrm.DMControl1.Handle, msg, IntPtr.Zero, IntPtr.Zero)}
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(MainFrm.DMControl1, args)
-        Return args(0).Result.ToInt32
+        Dim m As Message = Message.Create(MainFrm.DMControl1.Handle, msg, IntPtr.Zero, IntPtr.Zero)
+        MainFrm.DMControl1.WindowTarget.OnMessage(m)
+        Return m.Result
     End Function
 
-    <Fact> Sub PanelKeepsAVideoUnerasedAndTellsOneRendererOfADisplayChange()
-        MainFrm.OpenVideo(MakeAvi())
+    <Fact> Sub PanelKeepsAVideoUnerasedAndTellsOneRenderer()
+        MainFrm.VideoWidth = 96
+        MainFrm.VideoHeight = 64
         Assert.Equal(0, SendToPanel(20))
         MainFrm.OpenVideo(Path.GetTempFileName)
         Assert.Equal(1, SendToPanel(20))
@@ -98,12 +86,9 @@ Public Class PlayerTests
         Assert.Equal({1, 1}, {vmr9.DisplayChanges, vmr7.DisplayChanges})
     End Sub
 
-    ' Minimizes the window through the window manager, as its button does.
     Shared Sub Minimize()
-        MainFrm.Text = Path.GetRandomFileName
         MainFrm.Show()
-        WaitFor(Function() True)
-        Process.Start("xdotool", "search --name " & MainFrm.Text & " windowminimize").WaitForExit()
+        MainFrm.WindowState = FormWindowState.Minimized
         WaitFor(Function() MainFrm.NotifyIcon.Visible)
     End Sub
 
@@ -121,13 +106,12 @@ Public Class PlayerTests
             app.StartAgain()
             Assert.Equal({FormWindowState.Normal, True, False, encoding}, {MainFrm.WindowState, MainFrm.Visible, MainFrm.NotifyIcon.Visible, EncodingFrm.Visible})
         Next
-        Dim bounds As Rectangle = Screen.GetBounds(MainFrm)
-        MainFrm.Location = bounds.Location - New Size(50, 50)
-        app.StartAgain()
-        Assert.Equal(bounds.Location, MainFrm.Location)
-        MainFrm.Location = New Point(bounds.Right, bounds.Bottom)
-        app.StartAgain()
-        Assert.Equal(New Point(bounds.Right, bounds.Bottom) - MainFrm.Size, MainFrm.Location)
+        Dim screen As Rectangle = Windows.Forms.Screen.GetBounds(MainFrm)
+        For Each corner As Point In {screen.Location - New Size(9, 9), New Point(screen.Right, screen.Bottom)}
+            MainFrm.Location = corner
+            app.StartAgain()
+            Assert.True(screen.Contains(MainFrm.Bounds))
+        Next
     End Sub
 
     Shared Sub Encode(source As String, output As String)

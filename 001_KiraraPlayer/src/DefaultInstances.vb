@@ -1,4 +1,4 @@
-' The forms' default instances, for the application project, which has none of its own.
+' Default instances for the application project, which has none of its own.
 Public Module DefaultInstances
     Public ReadOnly Property MainFrm As MainFrm
         Get

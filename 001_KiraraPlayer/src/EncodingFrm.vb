@@ -2,11 +2,9 @@ Public Class EncodingFrm
     Public EncProcBool As Boolean
 
     ' The last settings, kept in the temp folder under the name MainFrm.encset.
-    Private ReadOnly Property EncsetPath As String
-        Get
-            Return Path.Combine(Path.GetTempPath, MainFrm.encset)
-        End Get
-    End Property
+    Private Function EncsetPath() As String
+        Return Path.Combine(Path.GetTempPath, MainFrm.encset)
+    End Function
 
     Private Sub EncodingFrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If File.Exists(EncsetPath) Then
@@ -17,12 +15,8 @@ Public Class EncodingFrm
     End Sub
 
     Private Sub EncodeButton_Click(sender As Object, e As EventArgs) Handles EncodeButton.Click
-        Dim encsetting As XElement = <Encoding><Source><%= Me.SourceTextBox.Text %></Source><Output><%= Me.OutputTextBox.Text %></Output></Encoding>
-        encsetting.Save(EncsetPath)
-        Dim ffmpeg As New Process
-        ffmpeg.StartInfo = New ProcessStartInfo("ffmpeg", "-y -i """ & Me.SourceTextBox.Text & """ """ & Me.OutputTextBox.Text & """")
-        ffmpeg.StartInfo.UseShellExecute = False
-        ffmpeg.EnableRaisingEvents = True
+        Call <Encoding><Source><%= Me.SourceTextBox.Text %></Source><Output><%= Me.OutputTextBox.Text %></Output></Encoding>.Save(EncsetPath)
+        Dim ffmpeg As New Process With {.EnableRaisingEvents = True, .StartInfo = New ProcessStartInfo("ffmpeg", "-y -i """ & Me.SourceTextBox.Text & """ """ & Me.OutputTextBox.Text & """")}
         AddHandler ffmpeg.Exited, Sub() EncProcBool = False
         EncProcBool = True
         ffmpeg.Start()

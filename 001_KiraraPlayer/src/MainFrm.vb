@@ -6,24 +6,24 @@ Public Class MainFrm
     Private Graph As IGraphBuilder
 
     Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
-        If Me.OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
-            OpenVideo(Me.OpenFileDialog1.FileName)
-        End If
+        Using dialog As New OpenFileDialog
+            If dialog.ShowDialog(Me) = DialogResult.OK Then OpenVideo(dialog.FileName)
+        End Using
     End Sub
 
-    Friend Sub OpenVideo(ByVal file As String)
+    Friend Sub OpenVideo(file As String)
         VMRWindowlessControl9 = Nothing
         VMRWindowlessControl = Nothing
         Graph = New FilterGraph
         If Me.VMR9ToolStripMenuItem.Checked Then
             VMRWindowlessControl9 = New VideoMixingRenderer9
-            Graph.AddFilter(VMRWindowlessControl9, "Video Mixing Renderer 9")
+            Graph.AddFilter(VMRWindowlessControl9, "VMR-9")
             VMRWindowlessControl9.SetVideoClippingWindow(Me.DMControl1.Handle)
             Graph.RenderFile(file, Nothing)
             VMRWindowlessControl9.GetNativeVideoSize(VideoWidth, VideoHeight, 0, 0)
         Else
             VMRWindowlessControl = New VideoMixingRenderer
-            Graph.AddFilter(VMRWindowlessControl, "Video Mixing Renderer")
+            Graph.AddFilter(VMRWindowlessControl, "VMR-7")
             VMRWindowlessControl.SetVideoClippingWindow(Me.DMControl1.Handle)
             Graph.RenderFile(file, Nothing)
             VMRWindowlessControl.GetNativeVideoSize(VideoWidth, VideoHeight, 0, 0)
@@ -42,7 +42,7 @@ Public Class MainFrm
     End Sub
 
     Private Sub MainFrm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Already in the tray: Mono still reports the window minimized while it is shown again.
+        ' Mono reports it minimized while it comes back from the tray.
         If Me.WindowState = FormWindowState.Minimized And Not Me.NotifyIcon.Visible Then
             Me.Hide()
             EncodingFrm.Hide()

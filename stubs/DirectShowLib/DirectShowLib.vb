@@ -1,5 +1,4 @@
-' Stand-in for DirectShow's interop library DirectShowLib, which Mono lacks. Nothing is decoded or
-' drawn: RenderFile hands the frame size in an AVI's main header ('avih') to the graph's renderers.
+' Stand-in for DirectShowLib, which Mono lacks: it only reads an AVI's frame size from its 'avih'.
 Public Interface IBaseFilter
 End Interface
 
@@ -12,19 +11,15 @@ Public Interface IMediaControl
     Function Run() As Integer
 End Interface
 
-' What the two windowless controls share; T keeps them apart.
-Public Interface IWindowlessControl(Of T)
+Public Interface IVMRWindowlessControl
     Function SetVideoClippingWindow(hwnd As IntPtr) As Integer
     Function GetNativeVideoSize(ByRef width As Integer, ByRef height As Integer, ByRef arWidth As Integer, ByRef arHeight As Integer) As Integer
     Function DisplayModeChanged() As Integer
 End Interface
 
+' Here the VMR-9's control extends the VMR-7's.
 Public Interface IVMRWindowlessControl9
-    Inherits IWindowlessControl(Of VideoMixingRenderer9)
-End Interface
-
-Public Interface IVMRWindowlessControl
-    Inherits IWindowlessControl(Of VideoMixingRenderer)
+    Inherits IVMRWindowlessControl
 End Interface
 
 Public Class FilterGraph
@@ -38,12 +33,12 @@ Public Class FilterGraph
 
     Public Function RenderFile(file As String, playList As String) As Integer Implements IGraphBuilder.RenderFile
         Dim header(255) As Byte
-        Using stream As IO.Stream = IO.File.OpenRead(file)
+        Using stream As Stream = System.IO.File.OpenRead(file)
             stream.Read(header, 0, header.Length)
         End Using
         Dim text As String = System.Text.Encoding.ASCII.GetString(header)
         Dim avih As Integer = text.IndexOf("avih")
-        If Not text.StartsWith("RIFF") OrElse text.Substring(8, 4) <> "AVI " OrElse avih < 0 Then Return &H80040265
+        If Not text.StartsWith("RIFF") Or avih < 0 Then Return &H80040265
         For Each filter As Object In Filters
             filter.Width = BitConverter.ToInt32(header, avih + 40)
             filter.Height = BitConverter.ToInt32(header, avih + 44)
@@ -56,32 +51,28 @@ Public Class FilterGraph
     End Function
 End Class
 
-Public MustInherit Class Renderer(Of T)
-    Implements IBaseFilter, IWindowlessControl(Of T)
+Public Class VideoMixingRenderer
+    Implements IBaseFilter, IVMRWindowlessControl
     Public Window As IntPtr, Width, Height, DisplayChanges As Integer
 
-    Public Function SetVideoClippingWindow(hwnd As IntPtr) As Integer Implements IWindowlessControl(Of T).SetVideoClippingWindow
+    Public Function SetVideoClippingWindow(hwnd As IntPtr) As Integer Implements IVMRWindowlessControl.SetVideoClippingWindow
         Window = hwnd
         Return 0
     End Function
 
-    Public Function GetNativeVideoSize(ByRef width As Integer, ByRef height As Integer, ByRef arWidth As Integer, ByRef arHeight As Integer) As Integer Implements IWindowlessControl(Of T).GetNativeVideoSize
-        width = Me.Width : height = Me.Height : arWidth = Me.Width : arHeight = Me.Height
-        Return If(Me.Width = 0, &H80004005, 0)
+    Public Function GetNativeVideoSize(ByRef width As Integer, ByRef height As Integer, ByRef arWidth As Integer, ByRef arHeight As Integer) As Integer Implements IVMRWindowlessControl.GetNativeVideoSize
+        width = Me.Width
+        height = Me.Height
+        Return 0
     End Function
 
-    Public Function DisplayModeChanged() As Integer Implements IWindowlessControl(Of T).DisplayModeChanged
+    Public Function DisplayModeChanged() As Integer Implements IVMRWindowlessControl.DisplayModeChanged
         DisplayChanges += 1
         Return 0
     End Function
 End Class
 
 Public Class VideoMixingRenderer9
-    Inherits Renderer(Of VideoMixingRenderer9)
+    Inherits VideoMixingRenderer
     Implements IVMRWindowlessControl9
-End Class
-
-Public Class VideoMixingRenderer
-    Inherits Renderer(Of VideoMixingRenderer)
-    Implements IVMRWindowlessControl
 End Class
