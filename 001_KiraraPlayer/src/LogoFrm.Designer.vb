@@ -5,6 +5,7 @@ Partial Class LogoFrm
     ' The logo's art is missing: the window is a blank placeholder.
     Private Sub InitializeComponent()
         Me.Timer1 = New Timer With {.Interval = 2000, .Enabled = True}
+        Me.BackColor = Color.White
         Me.ClientSize = New Size(320, 160)
         Me.FormBorderStyle = FormBorderStyle.None
         Me.StartPosition = FormStartPosition.CenterScreen
