@@ -24,7 +24,7 @@ End Interface
 
 Public Class FilterGraph
     Implements IGraphBuilder, IMediaControl
-    Private ReadOnly Filters As New List(Of Object)
+    Private ReadOnly Filters As New List(Of VideoMixingRenderer)
 
     Public Function AddFilter(filter As IBaseFilter, name As String) As Integer Implements IGraphBuilder.AddFilter
         Filters.Add(filter)
@@ -39,7 +39,7 @@ Public Class FilterGraph
         Dim text As String = System.Text.Encoding.ASCII.GetString(header)
         Dim avih As Integer = text.IndexOf("avih")
         If Not text.StartsWith("RIFF") Or avih < 0 Then Return &H80040265
-        For Each filter As Object In Filters
+        For Each filter As VideoMixingRenderer In Filters
             filter.Width = BitConverter.ToInt32(header, avih + 40)
             filter.Height = BitConverter.ToInt32(header, avih + 44)
         Next
