@@ -5,9 +5,7 @@ Namespace My
         Private Sub MyApplication_Startup(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             ' The name is the process id followed by a two-digit number from 10 to 99, e.g. id
             ' 4321 and 57 give "432157.xml".
-            Dim rnd As New Random
-            ' encsetのインスタンス化
-            MainFrm.encset = Process.GetCurrentProcess.Id & rnd.Next(10, 100) & ".xml"
+            MainFrm.encset = Process.GetCurrentProcess.Id & New Random().Next(10, 100) & ".xml"
             LogoFrm.Show()
         End Sub
 
