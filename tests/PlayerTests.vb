@@ -74,15 +74,15 @@ Public Class PlayerTests
     <Fact> Sub PanelKeepsAVideoUnerasedAndTellsOneRenderer()
         MainFrm.VideoWidth = 96
         MainFrm.VideoHeight = 64
-        Assert.Equal(0, SendToPanel(20))
+        Assert.Equal(0, SendToPanel(WM_ERASEBKGND))
         MainFrm.OpenVideo(Path.GetTempFileName)
-        Assert.Equal(1, SendToPanel(20))
+        Assert.Equal(1, SendToPanel(WM_ERASEBKGND))
         Dim vmr9 As New DirectShowLib.VideoMixingRenderer9, vmr7 As New DirectShowLib.VideoMixingRenderer
         MainFrm.VMRWindowlessControl9 = vmr9
         MainFrm.VMRWindowlessControl = vmr7
-        SendToPanel(126)
+        SendToPanel(WM_DISPLAYCHANGE)
         MainFrm.VMRWindowlessControl9 = Nothing
-        SendToPanel(126)
+        SendToPanel(WM_DISPLAYCHANGE)
         Assert.Equal({1, 1}, {vmr9.DisplayChanges, vmr7.DisplayChanges})
     End Sub
 

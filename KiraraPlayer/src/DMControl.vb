@@ -1,8 +1,8 @@
 Public Class DMControl
     Inherits Panel
 
-    Const WM_ERASEBKGND As Integer = 20
-    Const WM_DISPLAYCHANGE As Integer = 126
+    Friend Const WM_ERASEBKGND As Integer = 20
+    Friend Const WM_DISPLAYCHANGE As Integer = 126
 
     Protected Overrides Sub WndProc(ByRef m As Message)
         Select Case m.Msg
